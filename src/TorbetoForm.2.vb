@@ -424,7 +424,7 @@ Partial Public Class TorbetoForm
         timerThread1.Enabled = True
 
         Try
-            Me._tProc1 = New Thread(AddressOf _proc1.proc)
+            Me._tProc1 = New Thread(AddressOf _proc1.start_procPDF)
             _tProc1.Start()
         Catch ex As Exception
             lblProcMsg1.Text = ex.ToString()
