@@ -78,6 +78,18 @@ Public Class Class_PDFProc
 
 
 #Region "-PROC pdf"
+    ''' <summary>
+    ''' Makes a change to the form's controls on the form's own thread. The worker thread may not
+    ''' touch them itself: under Mono that broke the window's painting.
+    ''' </summary>
+    Private Sub _ui(ByVal change As MethodInvoker)
+        If Me.labelMsg.InvokeRequired Then
+            Me.labelMsg.Invoke(change)
+        Else
+            change()
+        End If
+    End Sub
+
     'percent
     Private Function _percent(ByVal idx As Integer, ByVal total As Integer) As Integer
         ' "/" is floating-point division, so 1 of 3 gives 33 rather than 0.
@@ -108,11 +120,14 @@ Public Class Class_PDFProc
         resultMsg.Clear()
 
         succ = True
+        ' System.Drawing off Windows takes '\' literally, so the folders get this machine's separator.
+        Me.outputDir = Replace(Me.outputDir, "\", Path.DirectorySeparatorChar)
+        Me.inputDir = Replace(Me.inputDir, "\", Path.DirectorySeparatorChar)
 
         '1.get total page
         If (Me.procType = 1) Then
             '1-pdf pages
-            labelMsg.Text = "正在获得PDF页面数..."
+            _ui(Sub() labelMsg.Text = "正在获得PDF页面数...")
             Dim pc As Integer = ImageUtil.GetImageFrameCount(pdfFile)
             '2.validate total
             If (Me.pageCount <= 0 Or Me.pageCount > pc) Then
@@ -128,7 +143,7 @@ Public Class Class_PDFProc
             Me.totalPageCount = (totalPages - Me.firstPageStart) + 1
         Else
             '2-jpgs
-            labelMsg.Text = "正在获得JPG文件数..."
+            _ui(Sub() labelMsg.Text = "正在获得JPG文件数...")
             jpgFiles = Directory.GetFiles(Me.inputDir, "*.jpg")
 
             If (jpgFiles.Length = 0) Then
@@ -148,32 +163,32 @@ Public Class Class_PDFProc
         End If
 
         '2.1.init 
-        Me.labelPageCount.Text = Me.totalPageCount.ToString()
-        Me.labelPageProc.Text = "0"
-        Me.pb1.Minimum = 0
-        Me.pb1.Value = 0
-        Me.pb1.Step = 1
+        _ui(Sub() Me.labelPageCount.Text = Me.totalPageCount.ToString())
+        _ui(Sub() Me.labelPageProc.Text = "0")
+        _ui(Sub() Me.pb1.Minimum = 0)
+        _ui(Sub() Me.pb1.Value = 0)
+        _ui(Sub() Me.pb1.Step = 1)
 
         'add the first page to detect the width and height
         If (Me.procType = 1) Then
             If (Me.pageAreaLimit = False) Then
                 ' One extra step covers the analysis pass in alyImgProp. With a page area set,
                 ' each page is cropped by percentage and no analysis runs.
-                Me.pb1.Maximum = Me.totalPageCount + 1
+                _ui(Sub() Me.pb1.Maximum = Me.totalPageCount + 1)
 
-                labelMsg.Text = "正在分析页面信息..."
+                _ui(Sub() labelMsg.Text = "正在分析页面信息...")
                 '==================================find the width&height======================
                 alyImgProp()
                 '==================================find the width&height======================
-                Me.pb1.PerformStep()
+                _ui(Sub() Me.pb1.PerformStep())
             Else
-                Me.pb1.Maximum = Me.totalPageCount
+                _ui(Sub() Me.pb1.Maximum = Me.totalPageCount)
             End If
         Else
-            Me.pb1.Maximum = Me.totalPageCount
+            _ui(Sub() Me.pb1.Maximum = Me.totalPageCount)
         End If
 
-        labelMsg.Text = "正在处理页面..."
+        _ui(Sub() labelMsg.Text = "正在处理页面...")
         j = 0
         m = 0
         ' _pIndex is raised only for pages that load, so a failed page uses up no file number
@@ -188,9 +203,9 @@ Public Class Class_PDFProc
 
                 If (File.Exists(Me._tiffFile) = False) Then
                     Me.resultMsg.Add("PDF页面未处理:[页" + i.ToString() + "]")
-                    Me.pb1.PerformStep()
+                    _ui(Sub() Me.pb1.PerformStep())
 
-                    Me.labelPageProc.Text = i.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%"
+                    _ui(Sub() Me.labelPageProc.Text = i.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%")
                 Else
                     j = j + 1
 
@@ -202,8 +217,8 @@ Public Class Class_PDFProc
                     ' kept.
                     ImageUtil.DeleteFile(Me._tiffFile)
 
-                    Me.pb1.PerformStep()
-                    Me.labelPageProc.Text = i.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%"
+                    _ui(Sub() Me.pb1.PerformStep())
+                    _ui(Sub() Me.labelPageProc.Text = i.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%")
 
                 End If
 
@@ -216,9 +231,9 @@ Public Class Class_PDFProc
 
                 If (File.Exists(Me._tiffFile) = False) Then
                     Me.resultMsg.Add("JPG文件未处理:[" + Me._tiffFile + "]")
-                    Me.pb1.PerformStep()
+                    _ui(Sub() Me.pb1.PerformStep())
 
-                    Me.labelPageProc.Text = m.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%"
+                    _ui(Sub() Me.labelPageProc.Text = m.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%")
                 Else
                     j = j + 1
 
@@ -226,8 +241,8 @@ Public Class Class_PDFProc
 
                     Me._procPDF()
 
-                    Me.pb1.PerformStep()
-                    Me.labelPageProc.Text = m.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%"
+                    _ui(Sub() Me.pb1.PerformStep())
+                    _ui(Sub() Me.labelPageProc.Text = m.ToString() + " , " + _percent(m, Me.totalPageCount).ToString() + "%")
                 End If
             Next
 
@@ -253,10 +268,10 @@ Public Class Class_PDFProc
 
             'build catalog xml
             If (Not Me.catalogXMLFile = "") Then
-                labelMsg.Text = "正在生成目录..."
+                _ui(Sub() labelMsg.Text = "正在生成目录...")
                 ' The progress bar is reset because BuildBookmarkXMLFromPDF receives it.
-                Me.pb1.Minimum = 0
-                Me.pb1.Value = 0
+                _ui(Sub() Me.pb1.Minimum = 0)
+                _ui(Sub() Me.pb1.Value = 0)
 
                 ' A catalog failure is logged in resultMsg, so the run still reaches file
                 ' verification.
@@ -269,7 +284,7 @@ Public Class Class_PDFProc
             End If
         End If
 
-        labelMsg.Text = "正在验证文件..."
+        _ui(Sub() labelMsg.Text = "正在验证文件...")
         Me.checkResult()
 
     End Function
@@ -307,7 +322,7 @@ Public Class Class_PDFProc
 
         If (err = True) Then
             Me.succ = False
-            Me.labelMsg.Text = "文件处理和验证信息，请查看Log.txt文件。"
+            _ui(Sub() Me.labelMsg.Text = "文件处理和验证信息，请查看Log.txt文件。")
         Else
             Me.succ = True
 
@@ -316,7 +331,7 @@ Public Class Class_PDFProc
                 File.Delete(sLogFile)
             End If
 
-            Me.labelMsg.Text = "成功完成。"
+            _ui(Sub() Me.labelMsg.Text = "成功完成。")
         End If
     End Sub
 
@@ -894,7 +909,7 @@ Public Class Class_PDFProc
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
                     g_m.Clear(Color.Transparent)
-                    g_m.DrawImage(img, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(CInt(rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_m.DrawImage(img, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "M.jpg"
                     Me.addResultFile(sf)
                     If (Me.quality = 1) Then
@@ -915,7 +930,7 @@ Public Class Class_PDFProc
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
                     g_b.Clear(Color.Transparent)
-                    g_b.DrawImage(img, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(CInt(rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_b.DrawImage(img, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "B.jpg"
                     Me.addResultFile(sf)
                     If (Me.quality = 1) Then

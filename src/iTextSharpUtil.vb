@@ -7,7 +7,7 @@ Public Class iTextSharpUtil
     ''' <summary>
     ''' Appends the PDF's bookmarks under the document's root as nested item elements, each with its
     ''' title and its page counted in the magazine's pages: the PDF page firstPageStart is page 1.
-    ''' Steps pb once per bookmark.
+    ''' Steps pb once per bookmark, on the thread of its window.
     ''' </summary>
     Public Shared Sub BuildBookmarkXMLFromPDF(ByVal pdfFile As String, ByVal doc As XmlDocument, ByVal firstPageStart As Integer, ByVal pb As ProgressBar)
         Dim reader As New PdfReader(pdfFile)
@@ -31,7 +31,7 @@ Public Class iTextSharpUtil
                 item.SetAttribute("page", CStr(CInt(page.Split(" "c)(0)) - firstPageStart + 1))
             End If
             parent.AppendChild(item)
-            pb.PerformStep()
+            pb.Invoke(New MethodInvoker(AddressOf pb.PerformStep))
 
             Dim kids As IList(Of INullValueDictionary(Of String, Object)) = bookmark("Kids")
             If kids IsNot Nothing Then

@@ -29,3 +29,20 @@ Module FormDriver
     End Sub
 
 End Module
+
+Module Conversion
+
+    ''' <summary>
+    ''' Fills the PDF file (or JPG folder) and the output folder, lets setup set the rest, presses 开始
+    ''' and waits until the window gives its controls back.
+    ''' </summary>
+    Sub Convert(ByVal form As TorbetoForm, ByVal input As String, ByVal outDir As String, Optional ByVal setup As Action = Nothing)
+        form.editPDFFile1.Text = input
+        form.editZineDir1.Text = outDir
+        If setup IsNot Nothing Then setup()
+        form.btnStart1.PerformClick()
+        Assert.False(form.btnStart1.Enabled)
+        WaitUntil(Function() form.btnStart1.Enabled)
+    End Sub
+
+End Module
