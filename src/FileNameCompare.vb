@@ -37,14 +37,14 @@ Friend Class FileNameCompare
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash; a blank path gives "".
+    ''' Returns the text after the last '\' or '/'; a blank path gives "".
     ''' </summary>
     Public Function _extractFileName(ByVal path As String) As Object
         If (path.Trim() = "") Then
             Return ""
         End If
 
-        Dim idx As Integer = path.LastIndexOf("\")
+        Dim idx As Integer = path.LastIndexOfAny({"\"c, "/"c})
         If (idx < 0) Then
             Return path.Trim()
         End If

@@ -12,8 +12,8 @@ Partial Public Class TorbetoForm
             OFD1.Multiselect = False
             If OFD1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 editPDFFile1.Text = OFD1.FileName
-                ' The output folder defaults to the PDF's own folder and keeps the trailing "\".
-                editZineDir1.Text = OFD1.FileName.Substring(0, OFD1.FileName.LastIndexOf("\") + 1)
+                ' The output folder defaults to the PDF's own folder and keeps its trailing '\' or '/'.
+                editZineDir1.Text = OFD1.FileName.Substring(0, OFD1.FileName.LastIndexOfAny({"\"c, "/"c}) + 1)
             End If
         Else
             FBD1.SelectedPath = "C:\"

@@ -126,8 +126,8 @@ Partial Public Class TorbetoForm
         End If
         If OFD1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             _xmlFile = OFD1.FileName
-            ' Keeps the trailing backslash, so file names can be appended directly to _outputDir.
-            _outputDir = _xmlFile.Substring(0, _xmlFile.LastIndexOf("\") + 1)
+            ' Keeps the trailing '\' or '/', so file names can be appended directly to _outputDir.
+            _outputDir = _xmlFile.Substring(0, _xmlFile.LastIndexOfAny({"\"c, "/"c}) + 1)
             editZineDir1.Text = _outputDir
             llblXMLFile1.Text = _xmlFile
             _readTorbetoXML(OFD1.FileName)
@@ -457,15 +457,27 @@ Partial Public Class TorbetoForm
         End If
     End Sub
     Private Sub llblVersion1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblVersion1.LinkClicked
-        System.Diagnostics.Process.Start("http://www.flipzine-maker.example/downloads.html")
+        _openUrl("http://www.flipzine-maker.example/downloads.html")
+    End Sub
+
+    ''' <summary>
+    ''' Opens the page in the browser. Mono finds no browser for a URL itself, so there it goes to
+    ''' xdg-open.
+    ''' </summary>
+    Private Sub _openUrl(ByVal url As String)
+        Try
+            System.Diagnostics.Process.Start(url)
+        Catch ex As System.ComponentModel.Win32Exception
+            System.Diagnostics.Process.Start("xdg-open", url)
+        End Try
     End Sub
 
     Private Sub pbLogo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbLogo1.Click
-        System.Diagnostics.Process.Start("http://www.flipzine-maker.example/")
+        _openUrl("http://www.flipzine-maker.example/")
     End Sub
 
     Private Sub LinkLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.Click
-        System.Diagnostics.Process.Start("http://www.flipzine-maker.example/")
+        _openUrl("http://www.flipzine-maker.example/")
     End Sub
 
     Private Sub llblOpenDir1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblOpenDir1.LinkClicked, llblOpenDir2.LinkClicked
@@ -479,7 +491,8 @@ Partial Public Class TorbetoForm
         editZineDir1.Text = _fullPathCheck(editZineDir1.Text, "\")
         _outputDir = editZineDir1.Text
         If Directory.Exists(_outputDir) = True Then
-            System.Diagnostics.Process.Start("explorer.exe", _outputDir)
+            ' Mono reads a '\' in a program's arguments as an escape: the path gets this machine's separator.
+            System.Diagnostics.Process.Start("explorer.exe", Replace(_outputDir, "\", IO.Path.DirectorySeparatorChar))
         Else
 
             _showMessage("[输出目录]不存在。")
@@ -508,7 +521,8 @@ Partial Public Class TorbetoForm
 
     Private Sub llblShowXML1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblShowXML1.LinkClicked, llblXMLFile1.LinkClicked
         If File.Exists(_xmlFile) = True Then
-            System.Diagnostics.Process.Start("notepad.exe", _xmlFile)
+            ' Mono reads a '\' in a program's arguments as an escape: the path gets this machine's separator.
+            System.Diagnostics.Process.Start("notepad.exe", Replace(_xmlFile, "\", IO.Path.DirectorySeparatorChar))
         Else
 
             _showMessage("XML在PDF生成电子杂志时会自动生成，用户可以在杂志生成后编辑并保存XML内容。用户也可以通过打开XML文件编辑，TORBETO电子杂志、电子图书的XML文件名固定为XML.xml。")
@@ -530,7 +544,8 @@ Partial Public Class TorbetoForm
         ' _getFileName once for each separator.
         Dim fname As String = _outputDir & _getFileName(_getFileName(editZineCatalog1.Text.Trim, "\"), "/")
         If File.Exists(fname) = True Then
-            System.Diagnostics.Process.Start("notepad.exe", fname)
+            ' Mono reads a '\' in a program's arguments as an escape: the path gets this machine's separator.
+            System.Diagnostics.Process.Start("notepad.exe", Replace(fname, "\", IO.Path.DirectorySeparatorChar))
         Else
             ' The message shows the raw field text, not the name that was looked up.
             _showMessage("文件[" & _outputDir & editZineCatalog1.Text.Trim & "]不存在。")

@@ -16,7 +16,8 @@ Partial Public Class TorbetoForm
         ' the folder.
         Dim sHtml As String = _outputDir + "show.html"
         If System.IO.File.Exists(sHtml) Then
-            System.Diagnostics.Process.Start("notepad.exe", sHtml)
+            ' Mono reads a '\' in a program's arguments as an escape: the path gets this machine's separator.
+            System.Diagnostics.Process.Start("notepad.exe", Replace(sHtml, "\", IO.Path.DirectorySeparatorChar))
         Else
             _showMessage("文件[" + _outputDir + "show.html]不存在。用户在生成[在线版]时，VELDETIX会自动生成HTML文件。")
         End If
@@ -413,12 +414,12 @@ Partial Public Class TorbetoForm
             Return ""
         End If
 
-        ' 找至后一个"\"位置
-        If path.LastIndexOf("\") < 0 Then
+        ' 找至后一个"\"或"/"位置
+        If path.LastIndexOfAny({"\"c, "/"c}) < 0 Then
             Return path.Trim()
         End If
 
-        Return path.Substring(path.LastIndexOf("\") + 1)
+        Return path.Substring(path.LastIndexOfAny({"\"c, "/"c}) + 1)
 
     End Function
 
@@ -427,14 +428,14 @@ Partial Public Class TorbetoForm
             Return ""
         End If
 
-        ' 找至后一个"\"位置
-        If path.LastIndexOf("\") < 0 Then
+        ' 找至后一个"\"或"/"位置
+        If path.LastIndexOfAny({"\"c, "/"c}) < 0 Then
             Return path.Trim()
         End If
 
-        ' Mid is 1-based, so a length of LastIndexOf drops the final "\", e.g. "C:\z\a.jpg" gives
+        ' Mid is 1-based, so a length of LastIndexOf drops the final separator, e.g. "C:\z\a.jpg" gives
         ' "C:\z".
-        Return Mid(path, 1, path.LastIndexOf("\"))
+        Return Mid(path, 1, path.LastIndexOfAny({"\"c, "/"c}))
 
     End Function
 
