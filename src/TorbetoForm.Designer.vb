@@ -1336,7 +1336,6 @@ Partial Class TorbetoForm
         Me.btnFileDownRN1.TabIndex = 10
         Me.btnFileDownRN1.Text = "下移(&D)"
         Me.btnFileDownRN1.UseVisualStyleBackColor = True
-        Me.btnFileDownRN1.Visible = False
         '
         'btnFileUpRN1
         '
@@ -1346,7 +1345,6 @@ Partial Class TorbetoForm
         Me.btnFileUpRN1.TabIndex = 9
         Me.btnFileUpRN1.Text = "上移(&U)"
         Me.btnFileUpRN1.UseVisualStyleBackColor = True
-        Me.btnFileUpRN1.Visible = False
         '
         'editFileStartNumRN1
         '

@@ -23,7 +23,13 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub PdfPagesFromCoverToLastPageBecomeNumberedPagesWithCatalogAndXml()
-        Convert(form, MakePdf(work, 6), outDir, Sub()
+        Dim pdf As String = MakePdf(work, 6)
+        ' 浏览 makes the PDF's folder the output folder.
+        Answering(Sub() form.btnBrowsePDF1.PerformClick(), dialog:=form.OFD1, file:=pdf)
+        Assert.Equal(pdf, form.editPDFFile1.Text)
+        Assert.Equal(work & "/", form.editZineDir1.Text)
+
+        Convert(form, pdf, outDir, Sub()
                                                     form.editFirstPageStart1.Text = "2"
                                                     form.editLastPage1.Text = "5"
                                                 End Sub)
@@ -142,7 +148,8 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub JpgFolderPagesComeInTheirNumberOrder()
-        Dim jpgDir As String = Path.Combine(work, "jpg")
+        ' A folder name with a number and a dot, which sorting by the whole path gets wrong.
+        Dim jpgDir As String = Path.Combine(work, "jpg.v2")
         Directory.CreateDirectory(jpgDir)
         MakeJpg(Path.Combine(jpgDir, "p1.jpg"), 400, 600, Color.Red)
         MakeJpg(Path.Combine(jpgDir, "p2.jpg"), 400, 500, Color.Green)

@@ -183,7 +183,8 @@ Public Class SettingsTests
     Public Sub LinksHandTheMagazineFilesToTheirPrograms()
         Using recorder As New Recorder()
             Conversion.Convert(form, MakePdf(outDir, 1), outDir)
-            Assert.True(File.Exists(Path.Combine(outDir, "torbeto.swf")))
+            ' The offline edition gets the viewer and its player, and no page.
+            Assert.True(File.Exists(Path.Combine(outDir, "torbeto.swf")) And File.Exists(Path.Combine(outDir, "play.exe")))
             Assert.False(File.Exists(Path.Combine(outDir, "show.html")))
             recorder.Place(Path.Combine(outDir, "play.exe"))
             File.WriteAllText(Path.Combine(outDir, "show.html"), "")
