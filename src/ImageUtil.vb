@@ -1,4 +1,3 @@
-Imports System.IO
 Imports iTextSharp.text.pdf
 
 Public Class ImageUtil
