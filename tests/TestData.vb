@@ -6,17 +6,15 @@ Module TestData
 
     ''' <summary>
     ''' A PDF of the given pages, 420 x 595 points each, white but for a box 300 x 435 points at 60, 80,
-    ''' red on its left half and blue on its right, with the page number; four bookmarks, two nested.
+    ''' red on its left half and blue on its right, with the page number; from 5 pages on, four bookmarks, two nested.
     ''' </summary>
     Function MakePdf(ByVal dir As String, ByVal pages As Integer) As String
         Dim ps As String = Path.Combine(dir, "in.ps")
         Dim pdf As String = Path.Combine(dir, "in.pdf")
+        Dim bookmarks As String = If(pages < 5, "", "[/Count 2 /Title (Part A) /Page 2 /OUT pdfmark [/Title (Chapter 1) /Page 3 /OUT pdfmark " &
+                                                  "[/Title (Chapter 2) /Page 4 /OUT pdfmark [/Title (Part B) /Page 5 /OUT pdfmark")
         File.WriteAllText(ps, String.Join(vbLf,
-            "%!PS", "<< /PageSize [420 595] >> setpagedevice",
-            "[/Count 2 /Title (Part A) /Page 2 /OUT pdfmark",
-            "[/Title (Chapter 1) /Page 3 /OUT pdfmark",
-            "[/Title (Chapter 2) /Page 4 /OUT pdfmark",
-            "[/Title (Part B) /Page 5 /OUT pdfmark",
+            "%!PS", "<< /PageSize [420 595] >> setpagedevice", bookmarks,
             "1 1 " & pages & " { /n exch def",
             "0.8 0.1 0.1 setrgbcolor 60 80 150 435 rectfill 0.1 0.1 0.8 setrgbcolor 210 80 150 435 rectfill",
             "1 1 1 setrgbcolor /Helvetica findfont 60 scalefont setfont 180 280 moveto n 3 string cvs show",
