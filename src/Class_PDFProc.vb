@@ -114,7 +114,6 @@ Public Class Class_PDFProc
         Dim totalPages As Integer
         Dim m As Integer
         Dim comparer As FileNameCompare
-        Dim x As Integer
 
         resultFiles.Clear()
         resultMsg.Clear()
@@ -144,17 +143,11 @@ Public Class Class_PDFProc
         Else
             '2-jpgs
             _ui(Sub() labelMsg.Text = "正在获得JPG文件数...")
-            jpgFiles = Directory.GetFiles(Me.inputDir, "*.jpg")
+            jpgFiles = Array.FindAll(Directory.GetFiles(Me.inputDir), Function(f) String.Equals(Path.GetExtension(f), ".jpg", StringComparison.OrdinalIgnoreCase))
 
             If (jpgFiles.Length = 0) Then
                 Return False
             Else
-                ' Lower-casing the paths first makes the fallback string comparison in
-                ' FileNameCompare ignore case.
-                For x = 0 To jpgFiles.Length - 1
-                    jpgFiles(x) = jpgFiles(x).ToLower()
-                Next
-
                 comparer = New FileNameCompare
                 Array.Sort(jpgFiles, comparer)
             End If

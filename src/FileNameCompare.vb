@@ -3,7 +3,7 @@ Friend Class FileNameCompare
 
     ''' <summary>
     ''' Sorts by the number in the file name when both names have one, so page2 comes before
-    ''' page12. Otherwise the full paths are compared as strings.
+    ''' page12. Otherwise the full paths are compared as strings, ignoring case.
     ''' </summary>
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         Dim num1 As String = _extractFileName(CType(x, String))
@@ -19,7 +19,7 @@ Friend Class FileNameCompare
             Return xIdx.CompareTo(yIdx)
         End If
 
-        Return System.String.Compare(CType(x, String), CType(y, String))
+        Return System.String.Compare(CType(x, String), CType(y, String), True)
 
     End Function
 

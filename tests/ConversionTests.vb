@@ -148,18 +148,20 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub JpgFolderPagesComeInTheirNumberOrder()
-        ' A folder name with a number and a dot, which sorting by the whole path gets wrong.
-        Dim jpgDir As String = Path.Combine(work, "jpg.v2")
+        ' A folder name with a number and a dot, which sorting by the whole path gets wrong, a capital
+        ' in the path and extensions in any case, as cameras name them.
+        Dim jpgDir As String = Path.Combine(work, "Pages.v2")
         Directory.CreateDirectory(jpgDir)
         MakeJpg(Path.Combine(jpgDir, "p1.jpg"), 400, 600, Color.Red)
-        MakeJpg(Path.Combine(jpgDir, "p2.jpg"), 400, 500, Color.Green)
-        MakeJpg(Path.Combine(jpgDir, "p10.jpg"), 400, 400, Color.Blue)
+        MakeJpg(Path.Combine(jpgDir, "P2.JPG"), 400, 500, Color.Green)
+        MakeJpg(Path.Combine(jpgDir, "p10.Jpg"), 400, 400, Color.Blue)
 
         Convert(form, jpgDir, outDir, Sub() form.rbFileType2.Checked = True)
 
         Assert.Equal({750, 625, 500}, {"BOOK001M.jpg", "BOOK002M.jpg", "BOOK003M.jpg"}.Select(Function(f) ImageSize(OutFile(f)).Height))
         Assert.Equal("3", form.editEndPage1.Text)
         Assert.True(File.Exists(OutFile("XML.xml")))
+        Assert.False(File.Exists(OutFile("Log.txt")))
     End Sub
 
     <Fact>
