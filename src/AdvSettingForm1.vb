@@ -38,11 +38,13 @@ Public Class AdvSettingForm1
         Dim bmP_W As Integer = CInt(pnc_W - pnc_W / 100 * tbRight1.Value - 3 - gzW + 1)
         Dim bmP_H As Integer = CInt(pnc_H - pnc_H / 100 * tbBottom1.Value - 3 - gzH + 1)
         Dim pp As Pen = New Pen(Color.Blue, 3)
-        ' Each redraw assigns a new bitmap as BackgroundImage.
+        ' Each redraw assigns a new bitmap as BackgroundImage and disposes the one it replaces.
         Dim bit As Bitmap = New Bitmap(pnc_W, pnc_H)
+        pnlPageArea1.BackgroundImage?.Dispose()
         pnlPageArea1.BackgroundImage = bit
         Dim gph As Graphics = Graphics.FromImage(bit)
         gph.DrawRectangle(pp, gzW, gzH, bmP_W, bmP_H)
+        gph.Dispose()
         pp.Dispose()
     End Sub
 

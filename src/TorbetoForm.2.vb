@@ -40,8 +40,9 @@ Partial Public Class TorbetoForm
     End Function
 
     ''' <summary>
-    ''' This checks the code point against 0x4E00 to 0x9FFF (19968 to 40959), which is the CJK
-    ''' Unified Ideographs block. A blank string always gives False.
+    ''' This checks the UTF-16 unit against 0x4E00 to 0x9FFF (19968 to 40959), which is the CJK
+    ''' Unified Ideographs block; a character outside the basic plane never falls in it. A blank
+    ''' string always gives False.
     ''' </summary>
     Private Function _isCHLetter(ByVal s As String, ByVal index As Integer)
         Dim iFrom, iTo As Integer
@@ -51,7 +52,7 @@ Partial Public Class TorbetoForm
         iTo = Convert.ToInt32("9fff", 16)
 
         If s.Trim() <> "" Then
-            n = Char.ConvertToUtf32(s, index)
+            n = AscW(s.Chars(index))
             If n >= iFrom And n <= iTo Then
                 Return True
             Else
@@ -76,16 +77,18 @@ Partial Public Class TorbetoForm
 
     ''' <summary>
     ''' This forces the extension. "cover" becomes "cover.jpg", "cover." becomes "cover.jpg" and
-    ''' "cover.png" becomes "cover.jpg". Blank input and "." are returned trimmed and unchanged.
+    ''' "cover.png" becomes "cover.jpg". A dot before the last '\' or '/' is no extension, so
+    ''' "http://a.b/cover" becomes "http://a.b/cover.jpg". Blank input and "." are returned
+    ''' trimmed and unchanged.
     ''' </summary>
     Private Function _fullExtCheck(ByVal file As String, ByVal ext As String) As String
         If file.Trim() = "" Or file.Trim() = "." Then Return file.Trim()
-        If file.LastIndexOf(".") < 0 Then
+        If file.LastIndexOf(".") < file.LastIndexOfAny({"\"c, "/"c}) + 1 Then
             Return file & "." & ext
         Else : If file.ToCharArray(0, file.Length)(file.Length - 1) = "." Then
                 Return file & ext
             Else
-                Return file.Replace(file.Substring(file.LastIndexOf("."), file.Length - file.LastIndexOf(".")), "." & ext)
+                Return file.Substring(0, file.LastIndexOf(".")) & "." & ext
             End If
         End If
     End Function
@@ -117,7 +120,7 @@ Partial Public Class TorbetoForm
     Private Function _getFileName(ByVal s As String, Optional ByVal lastLetter As String = "\") As String
         If s.Trim() = "" Then Return ""
         If s.LastIndexOf(lastLetter) >= 0 Then
-            Return s.Trim().Substring(s.LastIndexOf(lastLetter) + 1)
+            Return s.Trim().Substring(s.Trim().LastIndexOf(lastLetter) + 1)
         Else : Return s.Trim()
         End If
     End Function
@@ -315,7 +318,7 @@ Partial Public Class TorbetoForm
         editZineDir1.Text = _fullPathCheck(editZineDir1.Text, "\")
         ' By this point _check has made editZineDir1 end in "\". _xmlFile and _outputDir are built
         ' by plain concatenation, so "C:\out" becomes "C:\out\" and then "C:\out\XML.xml".
-        If CInt(editFirstPageStart1.Text) > 0 Then
+        If IsNumeric(editFirstPageStart1.Text) AndAlso CInt(editFirstPageStart1.Text) > 0 Then
             _proc1.firstPageStart = editFirstPageStart1.Text
         Else : _proc1.firstPageStart = 1
         End If
@@ -404,6 +407,7 @@ Partial Public Class TorbetoForm
 
         If editZineCatalog1.Text.Trim() <> "" Then
             _proc1.catalogXMLFile = "catalog.xml"
+        Else : _proc1.catalogXMLFile = ""
         End If
         If cbAdvSetting1.Checked Then
             _proc1.pageAreaLimit = True
@@ -564,7 +568,7 @@ Partial Public Class TorbetoForm
     End Sub
 
     Private Sub TorbetoForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        tcMain1.TabIndex = 0
+        tcMain1.SelectedIndex = 0
         cbImageQuality1.SelectedIndex = 2
         cbZineType1.SelectedIndex = 0
         cbBGAlign1.SelectedIndex = 1

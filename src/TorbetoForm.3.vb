@@ -13,20 +13,27 @@ Partial Public Class TorbetoForm
     Inherits System.Windows.Forms.Form
 
     Private Function _readTorbetoXML(ByVal filename As String) As Boolean
-        ' An empty name or a missing file returns False before anything on the form is changed.
+        ' An empty name, a missing file, a file that is no XML or has no setting under a Book root
+        ' returns False before anything on the form is changed.
         If filename = "" Or Not File.Exists(filename) Then
             Return False
         End If
         Dim xmlDoc As New XmlDocument
         ' With no resolver, external DTDs and entities referenced by the file are not fetched.
         xmlDoc.XmlResolver = Nothing
-        xmlDoc.Load(filename)
+        Try
+            xmlDoc.Load(filename)
+        Catch ex As XmlException
+            Return False
+        End Try
         '======main
+        If xmlDoc.SelectSingleNode("Book") Is Nothing Then Return False
         Dim bookXML As XmlNodeList = xmlDoc.SelectSingleNode("Book").ChildNodes
         Dim nodeXML As XmlNode
         Dim nodeElement As XmlElement
         nodeXML = bookXML.Item(0)
-        nodeElement = nodeXML
+        nodeElement = TryCast(nodeXML, XmlElement)
+        If nodeElement Is Nothing Then Return False
         editUrl1.Text = nodeElement.GetAttribute("baseurl")
         editUrlSub1.Text = nodeElement.GetAttribute("subpath")
         ' A non-empty baseurl switches to the online edition (index 1). Otherwise the current
@@ -74,10 +81,11 @@ Partial Public Class TorbetoForm
         editCover1.Text = nodeElement.GetAttribute("coverimage")
         editCover1B.Text = nodeElement.GetAttribute("coverimagezoomin")
         Dim bookmiddlealpha1 As String = nodeElement.GetAttribute("bookmiddlealpha")
-        ' The save omits this attribute for 0, so a file saved with 0 leaves the field at whatever
-        ' it held before.
+        ' The save omits this attribute for 0, so a missing one means 0.
         If bookmiddlealpha1 <> "" Then
             editMiddleAlpha.Text = bookmiddlealpha1
+        Else
+            editMiddleAlpha.Text = "0"
         End If
         ' A missing flag means unchecked, because the save writes "1" only for checked boxes.
         If nodeElement.GetAttribute("crossdomain") = "1" Then
@@ -85,10 +93,12 @@ Partial Public Class TorbetoForm
         Else
             cbCrossDomain1.Checked = False
         End If
-        ' Only an explicit "0" clears the tuner. A missing attribute leaves the checkbox as it
-        ' was, matching the save, which writes "0" only when it is unchecked.
+        ' Only an explicit "0" clears the tuner. A missing attribute checks it, matching the save,
+        ' which writes "0" only when it is unchecked.
         If nodeElement.GetAttribute("pagetuner") = "0" Then
             cbPageTuner.Checked = False
+        Else
+            cbPageTuner.Checked = True
         End If
         If nodeElement.GetAttribute("flippagesound") = "1" Then
             cbFlipSound1.Checked = True

@@ -56,6 +56,13 @@ Public Class ConversionTests
         Assert.Equal({"Part A", "Part B"}, items.Select(Function(e) e.GetAttribute("title")))
         Assert.Equal({"1", "4"}, items.Select(Function(e) e.GetAttribute("page")))
         Assert.Equal({"2", "3"}, items(0).SelectNodes("item").Cast(Of XmlElement)().Select(Function(e) e.GetAttribute("page")))
+
+        ' With the catalog field cleared, the next run writes no catalog.
+        Dim again As String = Path.Combine(work, "again")
+        Directory.CreateDirectory(again)
+        Convert(form, pdf, again, Sub() form.editZineCatalog1.Text = "")
+        Assert.False(File.Exists(Path.Combine(again, "catalog.xml")))
+        Assert.Equal("", form.editZineCatalog1.Text)
     End Sub
 
     <Fact>
@@ -149,14 +156,18 @@ Public Class ConversionTests
     <Fact>
     Public Sub JpgFolderPagesComeInTheirNumberOrder()
         ' A folder name with a number and a dot, which sorting by the whole path gets wrong, a capital
-        ' in the path and extensions in any case, as cameras name them.
+        ' in the path and extensions in any case, as cameras name them; the cover page field, which
+        ' only a PDF needs, left blank.
         Dim jpgDir As String = Path.Combine(work, "Pages.v2")
         Directory.CreateDirectory(jpgDir)
         MakeJpg(Path.Combine(jpgDir, "p1.jpg"), 400, 600, Color.Red)
         MakeJpg(Path.Combine(jpgDir, "P2.JPG"), 400, 500, Color.Green)
         MakeJpg(Path.Combine(jpgDir, "p10.Jpg"), 400, 400, Color.Blue)
 
-        Convert(form, jpgDir, outDir, Sub() form.rbFileType2.Checked = True)
+        Convert(form, jpgDir, outDir, Sub()
+                                          form.editFirstPageStart1.Text = ""
+                                          form.rbFileType2.Checked = True
+                                      End Sub)
 
         Assert.Equal({750, 625, 500}, {"BOOK001M.jpg", "BOOK002M.jpg", "BOOK003M.jpg"}.Select(Function(f) ImageSize(OutFile(f)).Height))
         Assert.Equal("3", form.editEndPage1.Text)

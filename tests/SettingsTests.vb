@@ -142,16 +142,23 @@ Public Class SettingsTests
         form.editMiddleAlpha.Text = "40"
         form.cbBGAlign1.SelectedIndex = 0
         form.tcMain1.SelectedIndex = 1
+        ' A file that is no XML, has no Book root or an empty one changes nothing.
+        Dim other As String = Path.Combine(outDir, "other.xml")
+        For Each content In {"not xml", "<Other />", "<Book />"}
+            File.WriteAllText(other, content)
+            Answering(Sub() form.btnOpenXML1.PerformClick(), dialog:=form.OFD1, file:=other)
+            Assert.Equal("40", form.editMiddleAlpha.Text)
+        Next
         Answering(Sub() form.btnOpenXML1.PerformClick(), dialog:=form.OFD1, file:=xmlFile)
 
         ' No baseurl keeps the edition; a loop count below 1 becomes 1; an unknown alignment keeps
-        ' the choice; missing flags clear but the page tuner and the middle alpha stay.
+        ' the choice; missing flags clear, but the page tuner is on and the middle alpha is 0.
         Assert.Equal(1, form.cbZineType1.SelectedIndex)
         Assert.Equal("1", form.editMp3Loop1.Text)
         Assert.Equal(0, form.cbBGAlign1.SelectedIndex)
         Assert.False(form.cbCrossDomain1.Checked)
-        Assert.False(form.cbPageTuner.Checked)
-        Assert.Equal("40", form.editMiddleAlpha.Text)
+        Assert.True(form.cbPageTuner.Checked)
+        Assert.Equal("0", form.editMiddleAlpha.Text)
     End Sub
 
     <Fact>
