@@ -27,11 +27,10 @@ Partial Public Class TorbetoForm
             Return False
         End Try
         '======main
-        If xmlDoc.SelectSingleNode("Book") Is Nothing Then Return False
-        Dim bookXML As XmlNodeList = xmlDoc.SelectSingleNode("Book").ChildNodes
+        Dim bookXML As XmlNodeList = xmlDoc.SelectSingleNode("Book")?.ChildNodes
         Dim nodeXML As XmlNode
         Dim nodeElement As XmlElement
-        nodeXML = bookXML.Item(0)
+        nodeXML = bookXML?.Item(0)
         nodeElement = TryCast(nodeXML, XmlElement)
         If nodeElement Is Nothing Then Return False
         editUrl1.Text = nodeElement.GetAttribute("baseurl")
