@@ -11,7 +11,7 @@ Public Class AdvSettingForm1
     ''' <summary>
     ''' Only the fields reset; sliders and labels keep their values.
     ''' </summary>
-    Public Sub c()
+    Public Sub ClearPageArea()
         tx = 0
         ty = 0
         bx = 0
@@ -30,20 +30,20 @@ Public Class AdvSettingForm1
     End Sub
 
     Private Sub _drawPageArea()
-        Dim pnc_W As Integer = pnlPageArea1.Width
-        Dim pnc_H As Integer = pnlPageArea1.Height
+        Dim panelW As Integer = pnlPageArea1.Width
+        Dim panelH As Integer = pnlPageArea1.Height
         ' Example: panel 295 wide, left 20, right 20 gives x 60 and width 174.
-        Dim gzW As Integer = CInt(pnc_W / 100 * tbLeft1.Value + 1)
-        Dim gzH As Integer = CInt(pnc_H / 100 * tbTop1.Value + 1)
-        Dim bmP_W As Integer = CInt(pnc_W - pnc_W / 100 * tbRight1.Value - 3 - gzW + 1)
-        Dim bmP_H As Integer = CInt(pnc_H - pnc_H / 100 * tbBottom1.Value - 3 - gzH + 1)
+        Dim areaX As Integer = CInt(panelW / 100 * tbLeft1.Value + 1)
+        Dim areaY As Integer = CInt(panelH / 100 * tbTop1.Value + 1)
+        Dim areaW As Integer = CInt(panelW - panelW / 100 * tbRight1.Value - 3 - areaX + 1)
+        Dim areaH As Integer = CInt(panelH - panelH / 100 * tbBottom1.Value - 3 - areaY + 1)
         Dim pp As Pen = New Pen(Color.Blue, 3)
         ' Each redraw assigns a new bitmap as BackgroundImage and disposes the one it replaces.
-        Dim bit As Bitmap = New Bitmap(pnc_W, pnc_H)
+        Dim bit As Bitmap = New Bitmap(panelW, panelH)
         pnlPageArea1.BackgroundImage?.Dispose()
         pnlPageArea1.BackgroundImage = bit
         Dim gph As Graphics = Graphics.FromImage(bit)
-        gph.DrawRectangle(pp, gzW, gzH, bmP_W, bmP_H)
+        gph.DrawRectangle(pp, areaX, areaY, areaW, areaH)
         gph.Dispose()
         pp.Dispose()
     End Sub

@@ -805,8 +805,8 @@ Public Class Class_PDFProc
         Dim g_m As System.Drawing.Graphics
         Dim g_b As System.Drawing.Graphics
         Dim img As System.Drawing.Image = tif
-        Dim mimaImageCodeInfo As System.Drawing.Imaging.ImageCodecInfo
-        Dim mimaImgParams As EncoderParameters = New EncoderParameters(1)
+        Dim jpegCodecInfo As System.Drawing.Imaging.ImageCodecInfo
+        Dim jpegParams As EncoderParameters = New EncoderParameters(1)
 
         Dim pic_m As Bitmap
         Dim pic_b As Bitmap
@@ -816,8 +816,8 @@ Public Class Class_PDFProc
             pic_m = New Bitmap(Me.width_m, Me.height_m)
             pic_b = New Bitmap(Me.width_b, Me.height_b)
         Else
-            mimaImageCodeInfo = Me.GetCodecInfo("image/jpeg")
-            mimaImgParams.Param(0) = New EncoderParameter(Encoder.Quality, Me.qualityNum)
+            jpegCodecInfo = Me.GetCodecInfo("image/jpeg")
+            jpegParams.Param(0) = New EncoderParameter(Encoder.Quality, Me.qualityNum)
             pic_m = New Bitmap(Me.width_m, Me.height_m)
             pic_b = New Bitmap(Me.width_b, Me.height_b)
         End If
@@ -897,7 +897,7 @@ Public Class Class_PDFProc
                     If (Me.quality = 1) Then
                         pic_m.Save(sf, ImageFormat.Jpeg)
                     Else
-                        pic_m.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_m.Save(sf, jpegCodecInfo, jpegParams)
                     End If
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
@@ -908,7 +908,7 @@ Public Class Class_PDFProc
                     If (Me.quality = 1) Then
                         pic_m.Save(sf, ImageFormat.Jpeg)
                     Else
-                        pic_m.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_m.Save(sf, jpegCodecInfo, jpegParams)
                     End If
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + tmp)
@@ -918,7 +918,7 @@ Public Class Class_PDFProc
                     If (Me.quality = 1) Then
                         pic_b.Save(sf, ImageFormat.Jpeg)
                     Else
-                        pic_b.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_b.Save(sf, jpegCodecInfo, jpegParams)
                     End If
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
@@ -929,7 +929,7 @@ Public Class Class_PDFProc
                     If (Me.quality = 1) Then
                         pic_b.Save(sf, ImageFormat.Jpeg)
                     Else
-                        pic_b.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_b.Save(sf, jpegCodecInfo, jpegParams)
                     End If
 
                 Else
@@ -947,10 +947,10 @@ Public Class Class_PDFProc
                     Else
                         sf = Me.outputDir + fileName + "M.jpg"
                         Me.addResultFile(sf)
-                        pic_m.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_m.Save(sf, jpegCodecInfo, jpegParams)
                         sf = Me.outputDir + fileName + "B.jpg"
                         Me.addResultFile(sf)
-                        pic_b.Save(sf, mimaImageCodeInfo, mimaImgParams)
+                        pic_b.Save(sf, jpegCodecInfo, jpegParams)
                     End If
                 End If
             End If

@@ -3,7 +3,7 @@ Partial Class TorbetoForm
 
     Friend WithEvents tcMain1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
-#Region "Cooz"
+#Region "控件"
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents btnBrowsePDF1 As System.Windows.Forms.Button
     Friend WithEvents editPDFFile1 As System.Windows.Forms.TextBox

@@ -457,8 +457,8 @@ Partial Public Class TorbetoForm
             ' selected. They are copied only if the output folder and the show.html template under
             ' TORBETO_ONLINE exist.
             If editUrl1.Text <> "" And editUrlSub1.Text <> "" Then
-                Dim cooDir As String = _appPath & "TORBETO_ONLINE\"
-                If Directory.Exists(_outputDir) = True And File.Exists(cooDir & "show.html") = True Then
+                Dim onlineDir As String = _appPath & "TORBETO_ONLINE\"
+                If Directory.Exists(_outputDir) = True And File.Exists(onlineDir & "show.html") = True Then
 
                     _copyTorbetoFiles()
                 End If
