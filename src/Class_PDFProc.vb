@@ -606,10 +606,10 @@ Public Class Class_PDFProc
 
         Dim row As Integer
 
-        '1-get top point
+        '1-get left edge
         row = 0
         y = CInt((pic.Height - 1) / 2)
-        Dim top_num As Integer = 0
+        Dim left_num As Integer = 0
         x = 0
         While (True)
             pixel = pic.GetPixel(x, y).ToArgb()
@@ -617,7 +617,7 @@ Public Class Class_PDFProc
 
             ' A pixel counts as content when any channel is below 254.
             If ((r < 254) Or (g < 254) Or (b < 254)) Then
-                top_num = x
+                left_num = x
                 Exit While
             End If
 
@@ -632,17 +632,17 @@ Public Class Class_PDFProc
             row += 1
         End While
 
-        '2-get left point
+        '2-get top edge
         row = 0
         x = CInt((pic.Width - 1) / 2)
-        Dim left_num As Integer = 0
+        Dim top_num As Integer = 0
         y = 0
         While (True)
             pixel = pic.GetPixel(x, y).ToArgb()
             _getRGB(pixel, r, g, b)
 
             If ((r < 254) Or (g < 254) Or (b < 254)) Then
-                left_num = y
+                top_num = y
                 Exit While
             End If
 
@@ -654,19 +654,19 @@ Public Class Class_PDFProc
             row = row + 1
         End While
 
-        '3-get bottom point
+        '3-get right edge
         row = 0
 
         x = pic.Width - 1
         y = CInt((pic.Height - 1) / 2)
-        Dim bottom_num As Integer = pic.Width - 1
+        Dim right_num As Integer = pic.Width - 1
         While (True)
             pixel = pic.GetPixel(x, y).ToArgb()
 
             _getRGB(pixel, r, g, b)
 
             If ((r < 254) Or (g < 254) Or (b < 254)) Then
-                bottom_num = x
+                right_num = x
                 Exit While
             End If
 
@@ -679,10 +679,10 @@ Public Class Class_PDFProc
         End While
 
 
-        '-get right bottom point
+        '4-get bottom edge
         row = 0
         x = CInt((pic.Width - 1) / 2)
-        Dim right_num1 As Integer = pic.Height - 1
+        Dim bottom_num As Integer = pic.Height - 1
         y = pic.Height - 1
         While (True)
             pixel = pic.GetPixel(x, y).ToArgb()
@@ -690,7 +690,7 @@ Public Class Class_PDFProc
             _getRGB(pixel, r, g, b)
 
             If ((r < 254) Or (g < 254) Or (b < 254)) Then
-                right_num1 = y
+                bottom_num = y
                 Exit While
             End If
 
@@ -707,34 +707,34 @@ Public Class Class_PDFProc
             ' Keeps whiteSpace pixels of margin: with whiteSpace 50, a margin found at 120
             ' becomes 70. If either margin is not larger than whiteSpace, both take the
             ' smaller value when both are above zero.
-            If ((top_num > Me.whiteSpace) And (left_num > Me.whiteSpace)) Then
+            If ((left_num > Me.whiteSpace) And (top_num > Me.whiteSpace)) Then
                 'white size
-                top_num = top_num - Me.whiteSpace 'minus
-                left_num = left_num - Me.whiteSpace
+                left_num = left_num - Me.whiteSpace 'minus
+                top_num = top_num - Me.whiteSpace
             Else
-                If ((top_num > 0) And (left_num > 0)) Then 'set the 2 point to same
-                    If (top_num < left_num) Then
-                        left_num = top_num
-                    Else
+                If ((left_num > 0) And (top_num > 0)) Then 'set the 2 point to same
+                    If (left_num < top_num) Then
                         top_num = left_num
+                    Else
+                        left_num = top_num
                     End If
                 End If
             End If
 
             ' The right and bottom edges are widened only when both stay inside the image.
-            If ((bottom_num + Me.whiteSpace < (pic.Width - 1)) And (right_num1 + Me.whiteSpace < (pic.Height - 1))) Then
+            If ((right_num + Me.whiteSpace < (pic.Width - 1)) And (bottom_num + Me.whiteSpace < (pic.Height - 1))) Then
+                right_num = right_num + Me.whiteSpace
                 bottom_num = bottom_num + Me.whiteSpace
-                right_num1 = right_num1 + Me.whiteSpace
             End If
 
         End If
 
-        ' The box shrinks by one pixel on each side. For example, top_num 70 and bottom_num
+        ' The box shrinks by one pixel on each side. For example, left_num 70 and right_num
         ' 930 give _tx 71, _bx 929 and width_t 859.
-        Me._tx = (top_num + 1)
-        Me._ty = (left_num + 1)
-        Me._bx = (bottom_num - 1)
-        Me._by = (right_num1 - 1)
+        Me._tx = (left_num + 1)
+        Me._ty = (top_num + 1)
+        Me._bx = (right_num - 1)
+        Me._by = (bottom_num - 1)
 
         Me.width_t = Me._bx - Me._tx + 1 'calSize new width
         Me.height_t = Me._by - Me._ty + 1
