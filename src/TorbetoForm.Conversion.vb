@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports FreeImageAPI
 Imports iTextSharp.text.pdf
 Imports System.IO
 

@@ -7,7 +7,6 @@ Imports iTextSharp
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 Imports iTextSharp.text.xml
-Imports FreeImageAPI
 
 Partial Public Class TorbetoForm
     Inherits System.Windows.Forms.Form
