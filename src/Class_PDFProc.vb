@@ -109,7 +109,6 @@ Public Class Class_PDFProc
         Dim i As Integer
         Dim j As Integer
 
-        Dim sMsg As String
         Dim jpgFiles() As String
         Dim totalPages As Integer
         Dim m As Integer
@@ -804,7 +803,6 @@ Public Class Class_PDFProc
         '2. convert pdf to tiff, and copy to jpg pic
         Dim g_m As System.Drawing.Graphics
         Dim g_b As System.Drawing.Graphics
-        Dim img As System.Drawing.Image = tif
         Dim jpegCodecInfo As System.Drawing.Imaging.ImageCodecInfo
         Dim jpegParams As EncoderParameters = New EncoderParameters(1)
 
@@ -875,7 +873,6 @@ Public Class Class_PDFProc
         Try
             Dim fileName As String
             Dim sf As String '存储文件的名称
-            Dim pageIdx As Integer '第一页开始
 
             ' When any size is zero nothing is drawn or saved and no file is recorded, so
             ' checkResult reports nothing for this page.
@@ -889,7 +886,7 @@ Public Class Class_PDFProc
                     ' startPage 3 they become 3,4 then 5,6.
                     tmp = 2 - Me.startPage
                     fileName = gFileName((Me._pIndex - 1) * 2 + tmp)
-                    g_m.DrawImage(img, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(rectSrc.X, rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_m.DrawImage(tif, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(rectSrc.X, rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "M.jpg"
                     Me.addResultFile(sf)
                     ' pic_m is reused for both halves, so the left half must be saved before
@@ -902,7 +899,7 @@ Public Class Class_PDFProc
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
                     g_m.Clear(Color.Transparent)
-                    g_m.DrawImage(img, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_m.DrawImage(tif, New Rectangle(0, 0, Me.width_m, Me.height_m), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "M.jpg"
                     Me.addResultFile(sf)
                     If (Me.quality = 1) Then
@@ -912,7 +909,7 @@ Public Class Class_PDFProc
                     End If
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + tmp)
-                    g_b.DrawImage(img, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(rectSrc.X, rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_b.DrawImage(tif, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(rectSrc.X, rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "B.jpg"
                     Me.addResultFile(sf)
                     If (Me.quality = 1) Then
@@ -923,7 +920,7 @@ Public Class Class_PDFProc
 
                     fileName = gFileName((Me._pIndex - 1) * 2 + (tmp + 1))
                     g_b.Clear(Color.Transparent)
-                    g_b.DrawImage(img, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
+                    g_b.DrawImage(tif, New Rectangle(0, 0, Me.width_b, Me.height_b), New Rectangle(CInt(rectSrc.X + rectSrc.Width / 2 + 1), rectSrc.Y, CInt(rectSrc.Width / 2), rectSrc.Height), GraphicsUnit.Pixel)
                     sf = Me.outputDir + fileName + "B.jpg"
                     Me.addResultFile(sf)
                     If (Me.quality = 1) Then
@@ -933,10 +930,9 @@ Public Class Class_PDFProc
                     End If
 
                 Else
-                    pageIdx = Me._pIndex
-                    fileName = gFileName(pageIdx)
-                    g_m.DrawImage(img, New Rectangle(0, 0, Me.width_m, Me.height_m), rectSrc, GraphicsUnit.Pixel)
-                    g_b.DrawImage(img, New Rectangle(0, 0, Me.width_b, Me.height_b), rectSrc, GraphicsUnit.Pixel)
+                    fileName = gFileName(Me._pIndex)
+                    g_m.DrawImage(tif, New Rectangle(0, 0, Me.width_m, Me.height_m), rectSrc, GraphicsUnit.Pixel)
+                    g_b.DrawImage(tif, New Rectangle(0, 0, Me.width_b, Me.height_b), rectSrc, GraphicsUnit.Pixel)
                     If (Me.quality = 1) Then
                         sf = Me.outputDir + fileName + "M.jpg"
                         Me.addResultFile(sf)
@@ -963,7 +959,6 @@ Public Class Class_PDFProc
             pic_b.Dispose()
             g_m.Dispose()
             g_b.Dispose()
-            img.Dispose()
         End Try
 
     End Function

@@ -141,12 +141,6 @@ Partial Public Class TorbetoForm
             _readTorbetoXML(OFD1.FileName)
         End If
     End Sub
-    Private Function _getStrLen_diy(ByVal s As String) As Integer
-        If s.Trim.Length > 8 Then
-            Return 7
-        End If
-        Return 0
-    End Function
     Private Function _xmlOptionCheck() As Boolean
         ' The trims write back to the fields, so the save sees the same trimmed text.
         editAlpha1.Text = editAlpha1.Text.Trim()
@@ -251,7 +245,6 @@ Partial Public Class TorbetoForm
                 End If
             End If
         Else
-            Dim leng As Integer = _getStrLen_diy(editUrl1.Text)
             If editUrl1.Text.Trim = "" Or Not _isHTTPStr(editUrl1.Text) Then
                 If MessageBox.Show("你现在选择的是[在线版]。[服务器URL]必须完整。" & vbCrLf & "正确例子 http://www.yourdomain.com/。是否继续保存XML内容?", "提示" + _logoString, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     editUrl1.Focus()
@@ -266,7 +259,6 @@ Partial Public Class TorbetoForm
                     Return False
                 End If
             End If
-            leng = _getStrLen_diy(editFirstLeftImg1.Text)
             If editFirstLeftImg1.Text.Trim <> "" And Not _isHTTPStr(editFirstLeftImg1.Text) Then
                 If MessageBox.Show("你现在选择的是[在线版]。[首左图]地址应该完整。" & vbCrLf & "正确例子 http://www.yourdomain.com/BOOK/BOOK001/my_left.jpg。是否继续保存XML内容?", "提示" + _logoString, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     editFirstLeftImg1.Focus()
@@ -274,7 +266,6 @@ Partial Public Class TorbetoForm
                     Return False
                 End If
             End If
-            leng = _getStrLen_diy(editBG1.Text)
             If editBG1.Text.Trim <> "" And Not _isHTTPStr(editBG1.Text) Then
                 If MessageBox.Show("你现在选择的是[在线版]。[背景图]地址应该完整。" & vbCrLf & "正确例子 http://www.yourdomain.com/BOOK/BOOK001/my_bg.jpg。是否继续保存XML内容?", "提示" + _logoString, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     editBG1.Focus()
@@ -282,7 +273,6 @@ Partial Public Class TorbetoForm
                     Return False
                 End If
             End If
-            leng = _getStrLen_diy(editMusic1.Text)
             If editMusic1.Text.Trim <> "" And Not _isHTTPStr(editMusic1.Text) Then
                 If MessageBox.Show("你现在选择的是[在线版]。[MP3音乐]地址应该完整。" & vbCrLf & "正确例子 http://www.yourdomain.com/BOOK/BOOK001/my_music.mp3。是否继续保存XML内容?", "提示" + _logoString, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     editMusic1.Focus()
@@ -291,7 +281,6 @@ Partial Public Class TorbetoForm
                 End If
 
             End If
-            leng = _getStrLen_diy(editZineCatalog1.Text)
             If editZineCatalog1.Text.Trim <> "" And Not _isHTTPStr(editZineCatalog1.Text) Then
                 If MessageBox.Show("你现在选择的是[在线版]。[目录XML]地址应该完整。" & vbCrLf & "正确例子 http://www.yourdomain.com/BOOK/BOOK001/my_catalog.xml。是否继续保存XML内容?", "提示" + _logoString, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     editZineCatalog1.Focus()
@@ -449,8 +438,7 @@ Partial Public Class TorbetoForm
         llblXMLFile1.Text = _xmlFile
         ' The options are checked after the file is chosen, so a rejected check still leaves the
         ' new file name shown in the link.
-        Dim xmlOC As Boolean = _xmlOptionCheck()
-        If xmlOC = True Then
+        If _xmlOptionCheck() = True Then
             _saveTorbetoXML()
             ' The online files are copied whenever both URL fields are filled, whatever edition is
             ' selected. They are copied only if the output folder and the show.html template under
