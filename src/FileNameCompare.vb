@@ -6,14 +6,14 @@ Friend Class FileNameCompare
     ''' page12. Otherwise the full paths are compared as strings, ignoring case.
     ''' </summary>
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Dim num1 As String = _extractFileName(CType(x, String))
-        Dim num2 As String = _extractFileName(CType(y, String))
+        Dim name1 As String = _extractFileName(CType(x, String))
+        Dim name2 As String = _extractFileName(CType(y, String))
 
         Dim xIdx As Decimal
         Dim yIdx As Decimal
 
-        xIdx = Me.GetFNumber(num1)
-        yIdx = Me.GetFNumber(num2)
+        xIdx = Me.GetFNumber(name1)
+        yIdx = Me.GetFNumber(name2)
 
         If (xIdx > 0 And yIdx > 0) Then
             Return xIdx.CompareTo(yIdx)

@@ -4,7 +4,7 @@ Partial Public Class TorbetoForm
 #Region "公共控制"
 
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblShowHTML1.LinkClicked
+    Private Sub llblShowHTML1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblShowHTML1.LinkClicked
         If _outputDir = "" Or Not System.IO.Directory.Exists(_outputDir) Then
             editZineDir1.Text = _fullPathCheck(editZineDir1.Text, "\")
             If editZineDir1.Text.Trim() <> "" And System.IO.Directory.Exists(editZineDir1.Text) Then
